@@ -1,6 +1,7 @@
 using System;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
+using System.Threading;
 
 namespace QUICKTIMESIMPLELib;
 
@@ -33,6 +34,78 @@ public class QuickTimeSimpleClass : _DQuickTimeSimple, QuickTimeSimple, _DQuickT
 	/// Members are dispatched by DispId, not by name or order, so each ID here must match the one
 	/// on _DQuickTimeSimple.
 	/// </summary>
+	[DispId(1)]
+	public virtual extern string MovieName
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(2)]
+	public virtual extern bool PlayOnOpen
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(3)]
+	public virtual extern int MovieHeight
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(4)]
+	public virtual extern int MovieWidth
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(5)]
+	public virtual extern int MovieTime
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(6)]
+	public virtual extern int MovieDuration
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(7)]
+	public virtual extern bool Stretch
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(8)]
+	public virtual extern bool ShowControls
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
 	[DispId(9)]
 	[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 	public virtual extern bool OpenMovie();
@@ -75,6 +148,78 @@ public class QuickTimeSimpleClass : _DQuickTimeSimple, QuickTimeSimple, _DQuickT
 [ComImport]
 public interface _DQuickTimeSimple
 {
+	[DispId(1)]
+	string MovieName
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(2)]
+	bool PlayOnOpen
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(3)]
+	int MovieHeight
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(4)]
+	int MovieWidth
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(5)]
+	int MovieTime
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(6)]
+	int MovieDuration
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(7)]
+	bool Stretch
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
+	[DispId(8)]
+	bool ShowControls
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		get;
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		set;
+	}
+
 	[DispId(9)]
 	[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 	bool OpenMovie();
@@ -102,4 +247,63 @@ public interface _DQuickTimeSimple
 	[DispId(-552)]
 	[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 	void AboutBox();
+}
+/// <summary>
+/// The events interface; its IID is the one the event provider's Init asks the connection point
+/// for. The control fires nothing that this library handles, so it has no members.
+/// </summary>
+[Guid("B6318EE0-6153-44ED-87A7-75931FE386C8")]
+[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+[TypeLibType(TypeLibTypeFlags.FHidden)]
+[ComImport]
+public interface _DQuickTimeSimpleEvents
+{
+}
+[ComEventInterface(typeof(_DQuickTimeSimpleEvents), typeof(_DQuickTimeSimpleEvents_EventProvider))]
+[TypeLibType(TypeLibTypeFlags.FHidden)]
+[ComVisible(false)]
+public interface _DQuickTimeSimpleEvents_Event
+{
+}
+/// <summary>
+/// The coclass interface: "new QuickTimeSimple()" creates QuickTimeSimpleClass.
+/// </summary>
+[Guid("DD67320B-580D-4E75-88C5-2FC8EF3E969C")]
+[CoClass(typeof(QuickTimeSimpleClass))]
+[ComImport]
+public interface QuickTimeSimple : _DQuickTimeSimple, _DQuickTimeSimpleEvents_Event
+{
+}
+internal sealed partial class _DQuickTimeSimpleEvents_EventProvider
+{
+	/// <summary>
+	/// Unadvises every sink helper that was advised and lets the connection point go. Before
+	/// Init there is no connection point, and nothing is done.
+	/// </summary>
+	public void Finalize()
+	{
+		Monitor.Enter(this);
+		try
+		{
+			if (m_ConnectionPoint != null)
+			{
+				foreach (_DQuickTimeSimpleEvents_SinkHelper helper in m_aEventSinkHelpers)
+				{
+					if (helper.m_dwCookie != 0)
+					{
+						m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+					}
+				}
+				m_aEventSinkHelpers.Clear();
+				m_ConnectionPoint = null;
+			}
+		}
+		catch (Exception)
+		{
+		}
+		finally
+		{
+			Monitor.Exit(this);
+		}
+	}
 }

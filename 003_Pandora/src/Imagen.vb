@@ -666,6 +666,8 @@ Public Class Imagen
 
         Dim openFileDialog_dataImported As New OpenFileDialog
         DataGrid.Rows.Clear()
+        tablaPixeles.Rows.Clear()
+        tablaPixeleswZoom.Rows.Clear()
         openFileDialog_dataImported.InitialDirectory = Principal.dirinicial
         openFileDialog_dataImported.Filter = "Datos X,Y (*.txt)|*.txt|Todos los archivos (*.*)|*.*"
         openFileDialog_dataImported.Multiselect = False
@@ -696,6 +698,7 @@ Public Class Imagen
                     itemdr(0) = datosImported(0)
                     itemdr(1) = datosImported(1)
                     tablaPixeles.Rows.Add(itemdr)
+                    tablaPixeleswZoom.Rows.Add(datosImported(0), datosImported(1))
                 Else
                     MsgBox("Ocurrió un error leyendo el archivo, verifique el formato.")
                     Exit Do
