@@ -365,7 +365,7 @@ Partial Class Imagen
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(54, 13)
         Me.Label4.TabIndex = 40
-        Me.Label4.Text = "Uni. de X:"
+        Me.Label4.Text = "Uni. de Y:"
         '
         'escala
         '

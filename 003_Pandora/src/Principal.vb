@@ -52,7 +52,6 @@ Public Class Principal
 		ChildForm.Top = 0
 		ChildForm.Show()
 
-		' The caption reads abierto and archivo as they are at the moment of the call.
 		Me.Text = "Pandora - " & abierto & ": " & archivo
 	End Sub
 
@@ -84,6 +83,7 @@ Public Class Principal
 				'apertura del video con QT
 
 				' show new form
+				abierto = "Video2"
 				ShowNewForm(Video2, EventArgs.Empty)
 				Video2.qt2.FileName = achivo
 				Dim nombre As Array
@@ -92,7 +92,6 @@ Public Class Principal
 				nombre = achivo.Split("\")
 				Video2.pelicula = nombre(nombre.Length - 1)
 				Video2.dirinicial2 = dirinicial
-				abierto = "Video2"
 
 
 			Else

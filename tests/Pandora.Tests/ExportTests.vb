@@ -74,6 +74,9 @@ Public Class ExportTests
                    img.borrarfila.PerformClick()
                    Assert.Equal({"20,30", "100,40"}, Rows(img.DataGrid))
                    Assert.Equal({True, False, True, False}, Drawn(img.PictureBox, points))
+                   ' tablaPixeles (used when the scale changes) is not drawn, so it is read directly.
+                   Dim table = CType(GetType(Pandora.Imagen).GetField("tablaPixeles", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(img), Data.DataTable)
+                   Assert.Equal({"20,30", "100,40"}, table.Rows.Cast(Of Data.DataRow).Select(Function(r) r(0).ToString() & "," & r(1).ToString()))
                End Sub)
     End Sub
 
@@ -92,9 +95,13 @@ Public Class ExportTests
                End Sub)
     End Sub
 
-    ''' <summary>Opens a white 200x150 png as Principal does and waits until Imagen has fitted it (zoom 100).</summary>
+    ''' <summary>
+    ''' Opens a white 200x150 png as Principal does and waits until Imagen has fitted it (zoom 100). The
+    ''' dialogs open in the folder, which holds no image: Mono's file dialog can deadlock when it is
+    ''' answered while it makes thumbnails, and it blocks on the pipes in /tmp itself.
+    ''' </summary>
     Private Function OpenImage() As String
-        Dim png = Path.Combine(folder, "blanco.png")
+        Dim png = Path.Combine(Directory.CreateDirectory(Path.Combine(folder, "img")).FullName, "blanco.png")
         Using b As New Bitmap(200, 150)
             Using g = Graphics.FromImage(b)
                 g.Clear(Color.White)
@@ -102,6 +109,7 @@ Public Class ExportTests
             b.Save(png, Imaging.ImageFormat.Png)
         End Using
         Ui.Forms.Principal.Show()
+        Ui.Forms.Principal.dirinicial = folder
         Ui.Answer(png)
         Ui.Forms.Principal.OpenImage.PerformClick()
         For k = 1 To 100
@@ -109,6 +117,7 @@ Public Class ExportTests
             Ui.Wait(50)
         Next
         Assert.NotEqual("", Ui.Forms.Imagen.imagenInfo.Text)
+        Ui.Forms.Principal.dirinicial = folder
         Return png
     End Function
 
@@ -117,6 +126,8 @@ Public Class ExportTests
         Dim file = Path.Combine(folder, name)
         Ui.Answer(New Action(Of Form)(Sub(f) CType(f, Pandora.exportar_datos).exportar.PerformClick()), file)
         button.PerformClick()
+        ' Ui answers a form once, so the next Exportar gets a new dialog.
+        Ui.Forms.exportar_datos = Nothing
         Return IO.File.ReadAllLines(file)
     End Function
 

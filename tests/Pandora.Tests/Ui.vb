@@ -12,6 +12,7 @@ Friend Module Ui
     Private host As Control
     Private ReadOnly pending As New Queue(Of Object)
     Private ReadOnly handled As New HashSet(Of Form)
+    Private ReadOnly seen As New Dictionary(Of Form, DateTime)
     ''' <summary>The texts of the message boxes shown since the last Reset.</summary>
     Public ReadOnly Messages As New List(Of String)
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
@@ -110,11 +111,18 @@ Friend Module Ui
         ready.WaitOne()
     End Sub
 
-    ''' <summary>Answers the newest modal form that has no answer yet, after the tick returns.</summary>
+    ''' <summary>
+    ''' Answers the newest modal form that has no answer yet, after the tick returns. A form that
+    ''' was hidden may be shown again, and is answered again. A file dialog is answered only once
+    ''' it has shown for a while: Mono's deadlocks when closed while still making thumbnails.
+    ''' </summary>
     Private Sub Answering(sender As Object, e As EventArgs)
         Dim modal = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not handled.Contains(f))
         If modal Is Nothing Then Return
-        handled.Add(modal)
+        If Not seen.ContainsKey(modal) Then seen(modal) = DateTime.Now
+        If TypeOf modal.GetType().GetField("owner", Flags)?.GetValue(modal) Is FileDialog AndAlso DateTime.Now < seen(modal).AddMilliseconds(700) Then Return
+        seen.Remove(modal)
+        If handled.Add(modal) Then AddHandler modal.VisibleChanged, Sub() If Not modal.Visible Then handled.Remove(modal)
         Dim answer As Object = If(pending.Count > 0, pending.Dequeue(), Nothing)
         host.BeginInvoke(New MethodInvoker(Sub() Respond(modal, answer)))
     End Sub
