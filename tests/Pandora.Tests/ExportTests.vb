@@ -97,11 +97,10 @@ Public Class ExportTests
 
     ''' <summary>
     ''' Opens a white 200x150 png as Principal does and waits until Imagen has fitted it (zoom 100). The
-    ''' dialogs open in the folder, which holds no image: Mono's file dialog can deadlock when it is
-    ''' answered while it makes thumbnails, and it blocks on the pipes in /tmp itself.
+    ''' dialogs open in the test's folder, not in one that another test left in config.ini.
     ''' </summary>
     Private Function OpenImage() As String
-        Dim png = Path.Combine(Directory.CreateDirectory(Path.Combine(folder, "img")).FullName, "blanco.png")
+        Dim png = Path.Combine(folder, "blanco.png")
         Using b As New Bitmap(200, 150)
             Using g = Graphics.FromImage(b)
                 g.Clear(Color.White)
@@ -117,7 +116,6 @@ Public Class ExportTests
             Ui.Wait(50)
         Next
         Assert.NotEqual("", Ui.Forms.Imagen.imagenInfo.Text)
-        Ui.Forms.Principal.dirinicial = folder
         Return png
     End Function
 
@@ -126,8 +124,6 @@ Public Class ExportTests
         Dim file = Path.Combine(folder, name)
         Ui.Answer(New Action(Of Form)(Sub(f) CType(f, Pandora.exportar_datos).exportar.PerformClick()), file)
         button.PerformClick()
-        ' Ui answers a form once, so the next Exportar gets a new dialog.
-        Ui.Forms.exportar_datos = Nothing
         Return IO.File.ReadAllLines(file)
     End Function
 
