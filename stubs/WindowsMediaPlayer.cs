@@ -1,6 +1,6 @@
 // Stand-in for the Windows Media Player control's interop (AxWMPLib), with only the members
 // Pandora's Video form calls. It is a plain Control, not AxHost (Mono's AxHost cannot make a
-// window); ffmpeg does the media work through Stubs.MediaFile and Stubs.Playback (QuickTime.cs).
+// window); ffmpeg does the media work through Stubs.MediaFile and Stubs.Playback.
 using System;
 using System.ComponentModel;
 using System.Drawing;
