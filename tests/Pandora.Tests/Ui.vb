@@ -95,20 +95,27 @@ Friend Module Ui
     Private Sub Start()
         If host IsNot Nothing Then Return
         Dim ready As New ManualResetEvent(False)
+        Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                Dim f As New Form With {.ShowInTaskbar = False, .Opacity = 0}
-                                host = f
-                                Dim h = f.Handle
-                                Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-                                AddHandler timer.Tick, AddressOf Answering
-                                timer.Start()
+                                Try
+                                    Dim f As New Form With {.ShowInTaskbar = False, .Opacity = 0}
+                                    Dim h = f.Handle
+                                    Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+                                    AddHandler timer.Tick, AddressOf Answering
+                                    timer.Start()
+                                    host = f
+                                Catch ex As Exception
+                                    failure = ex
+                                End Try
                                 ready.Set()
-                                Application.Run()
+                                If host IsNot Nothing Then Application.Run()
                             End Sub)
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         ready.WaitOne()
+        ' Without a display the UI thread cannot start: say so rather than wait for ever.
+        If failure IsNot Nothing Then Throw New InvalidOperationException("The UI thread could not start.", failure)
     End Sub
 
     ''' <summary>
