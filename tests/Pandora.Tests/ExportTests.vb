@@ -1,16 +1,6 @@
 ''' <summary>Exportar datos (issue 5): the file written for each usando, and Imagen's Cargar Datos reading it back.</summary>
 Public Class ExportTests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "pandora-export-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(folder)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(folder, True)
-    End Sub
+    Inherits WithFolder
 
     <Fact>
     Public Sub Export_WritesTheGridOfTheFormUsandoNames_AndNothingBeforeAnyExportar()

@@ -156,3 +156,18 @@ Friend Module Ui
         End If
     End Sub
 End Module
+
+''' <summary>Tests that write files: each test gets a new folder, deleted after it.</summary>
+Public MustInherit Class WithFolder
+    Implements IDisposable
+
+    Protected ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "pandora-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(folder, True)
+    End Sub
+End Class

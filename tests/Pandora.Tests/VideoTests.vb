@@ -5,17 +5,7 @@ Imports System.Globalization
 ''' the click-to-row rules and Video2's time/frame rules, on clips made with ffmpeg.
 ''' </summary>
 Public Class VideoTests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "pandora-video-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(folder)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(folder, True)
-    End Sub
+    Inherits WithFolder
 
     <Fact>
     Public Sub Video2_ClickOnMovie_AddsTimeXAndYFromBottom_AndStepsOnlyWithAvanzarConClick()
