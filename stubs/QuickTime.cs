@@ -84,7 +84,7 @@ namespace AxQTOControlLib
                 if (m == null) throw new ArgumentException("QuickTime cannot open " + value);
                 fileName = value;
                 movie = m;
-                Invalidate();
+                m.Fit();
                 if (StatusUpdate != null)
                     StatusUpdate(this, new _IQTControlEvents_StatusUpdateEvent((int)QTOControlLib.QTStatusCodesEnum.qtStatusMovieLoadStateComplete));
             }
@@ -212,9 +212,16 @@ namespace QTOLibrary
             }
         }
 
-        /// <summary>The shown size; setting it scales the shown frame.</summary>
-        public int Width { get { return width; } set { width = value; owner.Invalidate(); } }
-        public int Height { get { return height; } set { height = value; owner.Invalidate(); } }
+        /// <summary>The shown size; setting it scales the shown frame, and the control takes that size.</summary>
+        public int Width { get { return width; } set { width = value; Fit(); } }
+        public int Height { get { return height; } set { height = value; Fit(); } }
+
+        /// <summary>Sizes the control to the shown movie, as QuickTime's control does with no controller bar.</summary>
+        internal void Fit()
+        {
+            owner.Size = new Size(width, height);
+            owner.Invalidate();
+        }
 
         public QTTracks Tracks { get { return tracks; } }
 

@@ -120,18 +120,23 @@ namespace AxWMPLib
 
         public WMPMedia currentMedia { get { return current; } }
 
-        /// <summary>Setting it opens the file and starts playing.</summary>
+        /// <summary>
+        /// Setting it opens the file and starts playing. A file that holds no video leaves the
+        /// player with no media and raises nothing; the controls then do nothing.
+        /// </summary>
         public string URL
         {
             get { return url; }
             set
             {
                 Stubs.MediaFile media = Stubs.MediaFile.Open(value);
-                if (media == null) throw new ArgumentException("Windows Media Player cannot open " + value);
                 if (Play != null) Play.Pause();
                 url = value;
-                current = new WMPMedia(media);
-                Play = new Stubs.Playback(media, this);
+                ticker.Stop();
+                current = media == null ? null : new WMPMedia(media);
+                Play = media == null ? null : new Stubs.Playback(media, this);
+                Invalidate();
+                if (media == null) return;
                 SetState(9);
                 controls.play();
             }

@@ -188,8 +188,8 @@ Public Class ImagenTests
                    Ui.Reset()
                    Dim im = Open(1600, 1200)
                    Ui.Mouse(im.PictureBox, "OnMouseClick", 100, 100)
-                   Calibrate(im, {150, 0, 50, 0, 0, 200, 0, 100}, "50", "10")
-                   Assert.Equal("50;10", Row(im, 0))
+                   Calibrate(im, {350, 0, 50, 0, 0, 200, 0, 100}, "2.5", "10")
+                   Assert.Equal("0,8333;10", Row(im, 0))
                End Sub)
     End Sub
 

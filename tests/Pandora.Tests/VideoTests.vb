@@ -12,15 +12,14 @@ Public Class VideoTests
         Ui.Run(Sub()
                    Ui.Reset()
                    Dim v = OpenQT(Clip("clip.mov", 30, 2, "mpeg4"))
-                   Dim h = v.qt2.Height
                    Ui.Mouse(v.qt2, "OnMouseUp", 100, 50)
                    Assert.Equal("Frame: 1 de 60", v.framme.Text)
-                   Assert.Equal("00:00:00.0333", v.tiempo.Text)
+                   Assert.Equal("00:00:00,0333", v.tiempo.Text)
                    Ui.Mouse(v.qt2, "OnMouseUp", 120, 60)
                    v.nextWithClick.Checked = False
                    Ui.Mouse(v.qt2, "OnMouseUp", 130, 70)
                    Assert.Equal("Frame: 2 de 60", v.framme.Text)
-                   Assert.Equal({"0 100 " & (h - 50), "0.0333 120 " & (h - 60), "0.0667 130 " & (h - 70)}, Rows(v.DataGrid))
+                   Assert.Equal({"0 100 190", "0.0333 120 180", "0.0667 130 170"}, Rows(v.DataGrid))
                    Assert.Equal("Total de filas: 3", v.info.Text)
                End Sub)
     End Sub
@@ -35,11 +34,11 @@ Public Class VideoTests
                    v.paso.Value = 5
                    v.siguiente.PerformClick()
                    Assert.Equal("Frame: 5 de 60", v.framme.Text)
-                   Assert.Equal("00:00:00.1667", v.tiempo.Text)
+                   Assert.Equal("00:00:00,1667", v.tiempo.Text)
                    v.paso.Value = 2
                    v.anterior.PerformClick()
                    Assert.Equal("Frame: 3 de 60", v.framme.Text)
-                   Assert.Equal("00:00:00.1000", v.tiempo.Text)
+                   Assert.Equal("00:00:00,1000", v.tiempo.Text)
                    Ui.Mouse(v.qt2, "OnMouseUp", 10, 10)
                    v.paso.Value = 3
 
@@ -50,7 +49,7 @@ Public Class VideoTests
                    Assert.Equal(0, v.DataGrid.RowCount)
                    v.siguiente.PerformClick()
                    Assert.Equal("Frame: 3 de 120", v.framme.Text)
-                   Assert.Equal("00:00:00.0250000", v.tiempo.Text)
+                   Assert.Equal("00:00:00,0250000", v.tiempo.Text)
                End Sub)
     End Sub
 
@@ -59,7 +58,6 @@ Public Class VideoTests
         Ui.Run(Sub()
                    Ui.Reset()
                    Dim v = OpenQT(Clip("clip.mov", 30, 2, "mpeg4"))
-                   Dim h = v.qt2.Height
                    v.paso.Value = 3
                    v.siguiente.PerformClick()
                    v.AltaVelocidad.PerformClick()
@@ -70,14 +68,40 @@ Public Class VideoTests
                    Assert.Equal({"Video de alta velocidad", "FPS = 1000", "StaticFPS = 30", "320x240"}, Info(v))
                    Ui.Mouse(v.qt2, "OnMouseUp", 10, 20)
                    Assert.Equal("Frame: 6 de 60", v.framme.Text)
-                   Assert.Equal("00:00:00.0060000", v.tiempo.Text)
+                   Assert.Equal("00:00:00,0060000", v.tiempo.Text)
 
                    v.comun.PerformClick()
                    Assert.Equal({"Video comun", "FPS = 30", "StaticFPS = 30"}, Info(v))
                    Assert.Equal("", v.FPStxt.Text)
                    Assert.False(v.FPSbtn.Enabled)
                    Ui.Mouse(v.qt2, "OnMouseUp", 30, 40)
-                   Assert.Equal({"0.003 10 " & (h - 20), "0.2 30 " & (h - 40)}, Rows(v.DataGrid))
+                   Assert.Equal({"0.003 10 220", "0.2 30 200"}, Rows(v.DataGrid))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Video2_ControlTakesTheMovieSize_SoZoomScalesTheClickY()
+        Ui.Run(Sub()
+                   Ui.Reset()
+                   Dim v = OpenQT(Clip("clip.mov", 30, 2, "mpeg4"))
+                   Assert.Equal(New Size(320, 240), v.qt2.Size)
+                   v.zoom.SelectedItem = "200%"
+                   Assert.Equal(New Size(640, 480), v.qt2.Size)
+                   Ui.Mouse(v.qt2, "OnMouseUp", 200, 100)
+                   Assert.Equal({"0 200 380"}, Rows(v.DataGrid))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Video2_ClickWhilePlaying_LogsTheTimeReached_NotTheStart()
+        Ui.Run(Sub()
+                   Ui.Reset()
+                   Dim v = OpenQT(Clip("clip.mov", 30, 2, "mpeg4"))
+                   v.nextWithClick.Checked = False
+                   v.play.PerformClick()
+                   Ui.Wait(700)
+                   Ui.Mouse(v.qt2, "OnMouseUp", 10, 10)
+                   Assert.InRange(CDbl(v.DataGrid.Rows(0).Cells(0).Value), 0.5, 1.5)
                End Sub)
     End Sub
 
@@ -98,6 +122,22 @@ Public Class VideoTests
                    Dim x = v.wmp.Left, y = v.wmp.Top
                    Assert.Equal({"0 " & (x + 10) & " " & (y + 20), "0.1 " & (x + 30) & " " & (y + 40), "0.2 " & (x + 50) & " " & (y + 60)}, Rows(v.DataGrid))
                    Assert.Equal(0.2, v.wmp.Ctlcontrols.currentPosition, 6)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Video_FileWithNoVideo_OpensWithNothingToPlay()
+        Ui.Run(Sub()
+                   Ui.Reset()
+                   Dim file = Path.Combine(folder, "notes.txt")
+                   IO.File.WriteAllText(file, "hola")
+                   Open(file)
+                   Dim v = Ui.Forms.Video
+                   Assert.True(v.Visible)
+                   Assert.Null(v.wmp.currentMedia)
+                   v.play.PerformClick()
+                   Ui.Mouse(v.wmp, "OnMouseDown", 10, 20)
+                   Assert.Equal(0.0, v.wmp.Ctlcontrols.currentPosition)
                End Sub)
     End Sub
 
