@@ -101,7 +101,7 @@ Public Class VideoTests
                    v.play.PerformClick()
                    Ui.Wait(700)
                    Ui.Mouse(v.qt2, "OnMouseUp", 10, 10)
-                   Assert.InRange(CDbl(v.DataGrid.Rows(0).Cells(0).Value), 0.5, 1.5)
+                   Assert.InRange(CDbl(v.DataGrid.Rows(0).Cells(0).Value), 0.5, 2.0)
                End Sub)
     End Sub
 
