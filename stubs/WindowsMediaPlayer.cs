@@ -133,10 +133,12 @@ namespace AxWMPLib
                 if (Play != null) Play.Pause();
                 url = value;
                 ticker.Stop();
-                current = media == null ? null : new WMPMedia(media);
-                Play = media == null ? null : new Stubs.Playback(media, this);
+                current = null;
+                Play = null;
                 Invalidate();
                 if (media == null) return;
+                current = new WMPMedia(media);
+                Play = new Stubs.Playback(media, this);
                 SetState(9);
                 controls.play();
             }
