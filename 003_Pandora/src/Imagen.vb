@@ -617,6 +617,8 @@ Public Class Imagen
     End Sub
 
     Private Sub PictureBox_LoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles PictureBox.LoadCompleted
+        ' Mono paints a 24-bit image drawn at 1:1 as nothing, so keep a 32-bit copy.
+        PictureBox.Image = New Bitmap(PictureBox.Image)
         Panel1.Width = Principal.Width - 280
         Panel1.Height = Principal.Height - 180
 
