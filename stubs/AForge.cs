@@ -224,6 +224,13 @@ namespace AForge.Video.FFMPEG
             return b;
         }
 
+        /// <summary>Closes the file; ReadVideoFrame then fails until the next Open.</summary>
+        public void Close()
+        {
+            Stop();
+            file = null;
+        }
+
         void Stop()
         {
             if (frames == null) return;

@@ -15,7 +15,8 @@ namespace QTOControlLib
     /// <summary>The status the control reports in StatusUpdate.</summary>
     public enum QTStatusCodesEnum
     {
-        qtStatusMovieLoadStateComplete = 1
+        qtStatusMovieLoadStateComplete = 1,
+        qtStatusSizeChanged = 2
     }
 }
 
@@ -116,6 +117,14 @@ namespace AxQTOControlLib
         {
             base.OnPaint(e);
             if (movie != null) movie.Draw(e.Graphics);
+        }
+
+        /// <summary>A size change of a loaded movie is reported through StatusUpdate too, with its own code.</summary>
+        protected override void OnSizeChanged(EventArgs e)
+        {
+            base.OnSizeChanged(e);
+            if (movie != null && StatusUpdate != null)
+                StatusUpdate(this, new _IQTControlEvents_StatusUpdateEvent((int)QTOControlLib.QTStatusCodesEnum.qtStatusSizeChanged));
         }
 
         protected override void Dispose(bool disposing)

@@ -210,6 +210,7 @@ Public Class Imagen
         Dim Y As Integer
         ' The pen is rebuilt on every paint so that color and size changes take effect.
         ' CambiarColor and tamanio_selected only change the fields.
+        myPen.Dispose()
         myPen = New Pen(color_pto, tamanio_pto)
         Dim gr As Graphics = e.Graphics
         ' The first paint skips the axes, because Fzoom is 0 until PictureBox_LoadCompleted sets
@@ -441,8 +442,9 @@ Public Class Imagen
                     e.KeyChar = ""
                 End If
             ' Enter advances the shared wizard step in paso from whichever of these fields is
-            ' focused.
+            ' focused, once that field holds a number.
             Case ChrW(Keys.Enter)
+                If Not IsNumeric(sender.Text) Then Exit Sub
                 paso += 1
                 personalizar_escala(paso)
             Case Else
@@ -511,6 +513,7 @@ Public Class Imagen
             Y = Y * FzoomEjes
             fuente_ejes = New Font("Arial", 8)
 
+            myPenEjes.Dispose()
             myPenEjes = New Pen(color_ejes, tamanio_ejes)
             g.DrawLine(myPenEjes, 0, Y, PictureBox.Width, Y)
             contador = 1
@@ -560,6 +563,7 @@ Public Class Imagen
                 contador += 1
                 g.DrawString(unidadEjes, fuente_ejes, myBrush, X - 30 - desplazamientoY, index - 6)
             Next
+            fuente_ejes.Dispose()
         End If
     End Sub
 
@@ -592,6 +596,7 @@ Public Class Imagen
         If File.Exists(PictureBox.ImageLocation) Then
             imagenOriginal = Image.FromFile(PictureBox.ImageLocation)
             imagenResized = ResizeBitmap(imagenOriginal, PictureBox.Width, PictureBox.Height)
+            imagenOriginal.Dispose()
         Else
             MsgBox("Error: no se pudo encontrar el archivo original de la imagen!", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -606,7 +611,9 @@ Public Class Imagen
             gr.DrawEllipse(myPen, X - tamanio_ptoHalf, Y - tamanio_ptoHalf, tamanio_pto, tamanio_pto)
         Next index
 
+        gr.Dispose()
         imagenResized.Save(GuardarImagen.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+        imagenResized.Dispose()
 
     End Sub
 
@@ -667,14 +674,16 @@ Public Class Imagen
         Dim linea As String
 
         Dim openFileDialog_dataImported As New OpenFileDialog
-        DataGrid.Rows.Clear()
-        tablaPixeles.Rows.Clear()
-        tablaPixeleswZoom.Rows.Clear()
         openFileDialog_dataImported.InitialDirectory = Principal.dirinicial
         openFileDialog_dataImported.Filter = "Datos X,Y (*.txt)|*.txt|Todos los archivos (*.*)|*.*"
         openFileDialog_dataImported.Multiselect = False
 
         If openFileDialog_dataImported.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+            DataGrid.Rows.Clear()
+            tablaPixeles.Rows.Clear()
+            tablaPixeleswZoom.Rows.Clear()
+            Me.info.Text = "Filas: " & DataGrid.RowCount
+            borrarfila.Enabled = False
             Dim fName As String = openFileDialog_dataImported.FileName
             Dim srImported As New StreamReader(fName)
 
@@ -755,6 +764,7 @@ Public Class Imagen
         Dim returnImage As New Bitmap(width, height)
         drawingGraphics = Graphics.FromImage(returnImage)
         drawingGraphics.DrawImage(bitmapToResize, 0, 0, width, height)
+        drawingGraphics.Dispose()
 
         Return returnImage
     End Function

@@ -47,6 +47,9 @@ Public Class Video
         info.Text = "Total de filas: " & DataGrid.RowCount
        
         wmp.Ctlcontrols.play()
+        play.Text = "Pausa"
+        estado = 1
+        Timer1.Enabled = True
 
     End Sub
 
@@ -138,7 +141,7 @@ Public Class Video
 
     Private Sub wmp_MouseMoveEvent(sender As System.Object, e As AxWMPLib._WMPOCXEvents_MouseMoveEvent) Handles wmp.MouseMoveEvent
         Principal.ToolStripStatusLabel.Text = "Posición: X= " & e.fX & " - Y= " & e.fY
-        If wmpX + e.fX < wmpW And wmpX + e.fX < wmpW Then Cursor.Current = Cursors.Cross
+        If wmpX + e.fX < wmpW And wmpY + e.fY < wmpH Then Cursor.Current = Cursors.Cross
     End Sub
 
 

@@ -119,9 +119,11 @@ Public Class VideoTracking
             Else
                 y = e.Y
             End If
-            pb.CreateGraphics.DrawRectangle(pen2, x, y, W, H)
+            Using g As Graphics = pb.CreateGraphics
+                g.DrawRectangle(pen2, x, y, W, H)
+            End Using
             ' Xf/Yf is always the bottom-right corner. Xi/Yi may be any corner, which is why
-            ' Math.Min is applied when sampling.
+            ' sampling starts at Xf - W, Yf - H.
             Xf = x + W
             Yf = y + H
         End If
@@ -136,14 +138,16 @@ Public Class VideoTracking
         Gmax = 0
         Bmin = 256
         Bmax = 0
+        ' Until Paso 1 has captured a frame there is nothing to sample.
+        If pb.Image Is Nothing Then Exit Sub
         Dim BilBach As New Bitmap(pb.Image.Width, pb.Image.Height)
         ' BilBach now refers to pb's own image, so the in-place colour filter below alters the
         ' frame shown in pb, and the rectangles are drawn on that filtered frame.
         BilBach = pb.Image
-        ' Mouse coordinates are used directly as pixel coordinates, so the region must lie inside
-        ' the image. Both bounds are inclusive.
-        For i = Math.Min(Xi, Xf) To Xf
-            For j = Math.Min(Yi, Yf) To Yf
+        ' Mouse coordinates are used directly as pixel coordinates, so the region is cut to the
+        ' image. Both bounds are inclusive.
+        For i = Math.Max(0, Xf - W) To Math.Min(Xf, BilBach.Width - 1)
+            For j = Math.Max(0, Yf - H) To Math.Min(Yf, BilBach.Height - 1)
                 Dim R As Integer = BilBach.GetPixel(i, j).R
                 Dim G As Integer = BilBach.GetPixel(i, j).G
                 Dim B As Integer = BilBach.GetPixel(i, j).B
@@ -209,6 +213,8 @@ Public Class VideoTracking
                 grafico.DrawRectangle(pen, blob.Rectangle)
             Next
         End If
+        grafico.Dispose()
+        pen.Dispose()
         ' Drawing into the image does not repaint the PictureBox.
         pb.Refresh()
 

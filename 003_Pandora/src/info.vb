@@ -71,7 +71,7 @@ Public Class info
         End If
         ' For example, Windows 7 on AMD64 gives "Windows 7 x64 Edition " followed by the service
         ' pack text and the build.
-        Return osName & " " & prefix & " " & Environment.OSVersion.ServicePack & " - Build: " & Environment.Version.Build
+        Return osName & " " & prefix & " " & Environment.OSVersion.ServicePack & " - Build: " & Environment.OSVersion.Version.Build
     End Function
 
     ''' <summary>

@@ -177,6 +177,9 @@ Public Class Video2
 
     Private Sub parar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles parar.Click
         qt2.Movie.Stop()
+        play.Text = "Play >>"
+        estado = 0
+        Timer1.Enabled = False
 
     End Sub
 
@@ -282,10 +285,11 @@ Public Class Video2
     End Sub
 
     ''' <summary>
-    ''' Every StatusUpdate clears the logged rows and rewinds to time 0, so reloading discards the
-    ''' table.
+    ''' A StatusUpdate that reports a finished load clears the logged rows and rewinds to time 0, so
+    ''' reloading discards the table. Other statuses change nothing.
     ''' </summary>
     Private Sub qt_StatusUpdate(ByVal sender As Object, ByVal e As AxQTOControlLib._IQTControlEvents_StatusUpdateEvent) Handles qt2.StatusUpdate
+        If e.statusCode <> QTStatusCodesEnum.qtStatusMovieLoadStateComplete Then Exit Sub
         '--- Después de cargar el video (evento StatusUpate), empiezo a configurar los valores
         TrackBar1.Minimum = 0 'minimo del trackbar
         TrackBar1.Maximum = qt2.Movie.Duration 'maximo es a duracion de la pelicula    
@@ -314,6 +318,10 @@ Public Class Video2
 
 
         DataGrid.Rows.Clear()
+        tablaPixeles.Rows.Clear()
+        info.Text = "Total de filas: " & DataGrid.RowCount
+        borrarfila.Enabled = False
+        graph_update()
 
         TrackBar1.Value = 0 'seteo el trackbar en cero
 
@@ -451,6 +459,7 @@ Public Class Video2
         Dim brush As SolidBrush   'set up a random brush...
         brush = New SolidBrush(System.Drawing.Color.FromArgb(255 * Rnd(), 255 * Rnd(), 255 * Rnd()))
         g.FillEllipse(brush, 20, 20, 200, 200)
+        g.Dispose() : brush.Dispose()
         ' copy to the clipboard and paste to the movie
         Dim dataOb As New DataObject : dataOb.SetData(DataFormats.Bitmap, m_bmpFrame)
         Clipboard.SetDataObject(dataOb)
@@ -482,8 +491,8 @@ Public Class Video2
                 ' .SetDataSource can also take a QTMovie or QTTrack object as its parameter
                 ' Likewise for IQTObject's "destFileName" later.
                 .SetDataSource(qt2.Movie)
-                .ShowExportDialog()
                 .DestinationFileName = "C:\test\test.jpg"
+                .ShowExportDialog()
                 .BeginExport()
             End With
         End With
@@ -520,6 +529,7 @@ Public Class Video2
         'Es necesario que sea dado un valor válido (dentro de la precision de la camara). Verificar en la markeadora
         'el video lo muestra con esos FPS, pero puede no ser exactamente el que nosotros le seteamos.
         'Solo para video de alta velocidad: Modifico el Frammerate del video
+        If Not IsNumeric(FPStxt.Text) Then Exit Sub
         Frammerate = FPStxt.Text
 
         duracionVideo = TiempoReal(duration / (Frammerate * stepReal)).ToString
@@ -655,7 +665,7 @@ Public Class Video2
         With qt2.Movie
 
             ' *U*se existing area:
-            .Tracks.Remove(.Tracks.Count)
+            If .Tracks.Count > numLayers Then .Tracks.Remove(.Tracks.Count)
 
         End With
 

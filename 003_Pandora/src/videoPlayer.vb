@@ -4,6 +4,7 @@ Public Class videoPlayer
     Dim videoReader As VideoFileReader
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        If videoReader IsNot Nothing Then videoReader.Close()
         videoReader = New VideoFileReader
         videoReader.Open("C:\Soft\Pandora\Test_Tracking\Floating Tennis Ball.mp4")
 
@@ -15,7 +16,12 @@ Public Class videoPlayer
         Dim frame As Bitmap
         ' Each click shows only the next frame in file order.
         frame = videoReader.ReadVideoFrame
+        If PB.Image IsNot Nothing Then PB.Image.Dispose()
         PB.Image = frame
 
+    End Sub
+
+    Private Sub videoPlayer_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If videoReader IsNot Nothing Then videoReader.Close()
     End Sub
 End Class

@@ -55,6 +55,8 @@ Public Class ExportTests
                    Ui.Mouse(img.PictureBox, "OnMouseClick", points(3).X, points(3).Y)
 
                    Ui.Invoke(img, "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.Control Or Windows.Forms.Keys.Alt Or Windows.Forms.Keys.S))
+                   img.LoadDatos.PerformClick()
+                   Assert.Equal(4, img.DataGrid.RowCount)
                    Ui.Answer(Path.Combine(folder, "puntos.txt"))
                    img.LoadDatos.PerformClick()
                    Assert.Equal({"20,30", "60,70", "100,40"}, Rows(img.DataGrid))
@@ -82,6 +84,13 @@ Public Class ExportTests
                    Ui.Forms.Imagen.LoadDatos.PerformClick()
                    Assert.Equal({"1,2", "3,4"}, Rows(Ui.Forms.Imagen.DataGrid))
                    Assert.Equal({"Ocurrió un error leyendo el archivo, verifique el formato."}, Ui.Messages)
+
+                   ' A file with no data lines leaves nothing to delete.
+                   IO.File.WriteAllLines(file, {"a", "b", "c", "d", "e", "X" & vbTab & "Y"})
+                   Ui.Answer(file)
+                   Ui.Forms.Imagen.LoadDatos.PerformClick()
+                   Assert.Equal("Filas: 0", Ui.Forms.Imagen.info.Text)
+                   Assert.False(Ui.Forms.Imagen.borrarfila.Enabled)
                End Sub)
     End Sub
 

@@ -206,7 +206,7 @@ Public Class ImagenTests
     End Sub
 
     <Fact>
-    Public Sub DxDyKeys_TakeDigitsAndOneComma_EnterAdvancesTheStep()
+    Public Sub DxDyKeys_TakeDigitsAndOneComma_EnterAdvancesTheStepOnceANumberIsTyped()
         Ui.Run(Sub()
                    Ui.Reset()
                    Dim im = Open(800, 600)
@@ -216,6 +216,8 @@ Public Class ImagenTests
                        Ui.Mouse(im.PictureBox, "OnMouseClick", 100 * i, 100 * i)
                    Next
                    Assert.StartsWith("Paso 5:", im.mensaje1.Text)
+                   Ui.Keys(im.DX, vbCr)
+                   Assert.StartsWith("Paso 5:", im.mensaje1.Text)
                    Assert.Equal("1" & ChrW(0) & "2," & ChrW(8), Ui.Keys(im.DX, "1a2." & ChrW(8)))
                    im.DX.Text = "1,5"
                    Assert.Equal(ChrW(0) & ChrW(0) & "7", Ui.Keys(im.DX, ",.7"))
@@ -224,6 +226,7 @@ Public Class ImagenTests
                    Assert.True(im.DX.ReadOnly)
                    Assert.False(im.DY.ReadOnly)
                    Assert.Equal(ChrW(0) & "3,", Ui.Keys(im.DY, "-3,"))
+                   im.DY.Text = "3,"
                    Ui.Keys(im.DY, vbCr)
                    Assert.StartsWith("Paso 7:", im.mensaje1.Text)
                End Sub)

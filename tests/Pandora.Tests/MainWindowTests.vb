@@ -78,7 +78,7 @@ Public Class MainWindowTests
                                                  End Sub))
                    Ui.Forms.Principal.InformaciónDelSistemaToolStripMenuItem.PerformClick()
                    Assert.StartsWith("Unix ", text)
-                   Assert.Contains(" - Build: " & Environment.Version.Build, text)
+                   Assert.Contains(" - Build: " & Environment.OSVersion.Version.Build, text)
                    Assert.EndsWith(vbNewLine & "Microsoft Excel: OK", text)
                End Sub)
     End Sub

@@ -47,6 +47,7 @@ Public Class VideoTests
                    Assert.Equal({"Video de alta velocidad", "FPS = 120", "StaticFPS = 120", "320x240"}, Info(v))
                    Assert.Equal("Frame: 0 de 120", v.framme.Text)
                    Assert.Equal(0, v.DataGrid.RowCount)
+                   Assert.Equal("Total de filas: 0", v.info.Text)
                    v.siguiente.PerformClick()
                    Assert.Equal("Frame: 3 de 120", v.framme.Text)
                    Assert.Equal("00:00:00,0250000", v.tiempo.Text)
@@ -62,6 +63,7 @@ Public Class VideoTests
                    v.siguiente.PerformClick()
                    v.AltaVelocidad.PerformClick()
                    Assert.True(v.FPSbtn.Enabled)
+                   v.FPSbtn.PerformClick()
                    Assert.Equal("Video comun", v.videoInfo.Lines(0))
                    v.FPStxt.Text = "1000"
                    v.FPSbtn.PerformClick()
@@ -80,15 +82,16 @@ Public Class VideoTests
     End Sub
 
     <Fact>
-    Public Sub Video2_ControlTakesTheMovieSize_SoZoomScalesTheClickY()
+    Public Sub Video2_ControlTakesTheMovieSize_SoZoomScalesTheClickY_AndKeepsTheRows()
         Ui.Run(Sub()
                    Ui.Reset()
                    Dim v = OpenQT(Clip("clip.mov", 30, 2, "mpeg4"))
                    Assert.Equal(New Size(320, 240), v.qt2.Size)
+                   Ui.Mouse(v.qt2, "OnMouseUp", 200, 100)
                    v.zoom.SelectedItem = "200%"
                    Assert.Equal(New Size(640, 480), v.qt2.Size)
                    Ui.Mouse(v.qt2, "OnMouseUp", 200, 100)
-                   Assert.Equal({"0 200 380"}, Rows(v.DataGrid))
+                   Assert.Equal({"0 200 140", "0.0333 200 380"}, Rows(v.DataGrid))
                End Sub)
     End Sub
 

@@ -34,4 +34,32 @@ Public Class VideoTrackingTests
                    Assert.Contains(red, Function(p) p.Y >= square.Bottom - 2 AndAlso p.X = 170)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AplicarThresh_WithNoFrameDoesNothing_AndSamplesTheWholeSelectionInsideTheFrame()
+        Ui.Run(Sub()
+                   Ui.Reset()
+                   Dim vt = Ui.Forms.VideoTracking
+                   vt.Show()
+                   vt.aplicarThresh.PerformClick()
+                   Assert.Equal("--------", vt.RangoColores.Text)
+
+                   ' A 100x80 frame, smaller than the box, with a square in its bottom-right corner.
+                   Dim sample = Function(x0 As Integer, y0 As Integer, x1 As Integer, y1 As Integer) As String
+                                    Dim frame As New Bitmap(100, 80)
+                                    Using g = Graphics.FromImage(frame)
+                                        g.Clear(Color.White)
+                                        g.FillRectangle(New SolidBrush(Color.FromArgb(255, 150, 150)), 60, 50, 40, 30)
+                                    End Using
+                                    vt.pb.Image = frame
+                                    Ui.Mouse(vt.pb, "OnMouseDown", x0, y0)
+                                    Ui.Mouse(vt.pb, "OnMouseMove", x1, y1)
+                                    Ui.Mouse(vt.pb, "OnMouseUp", x1, y1)
+                                    vt.aplicarThresh.PerformClick()
+                                    Return vt.RangoColores.Text
+                                End Function
+                   Assert.Equal("R = 255-255 / G = 150-150 / B = 150-150", sample(70, 60, vt.pb.Width + 10, vt.pb.Height + 10))
+                   Assert.Equal("R = 255-255 / G = 150-255 / B = 150-255", sample(90, 75, 50, 40))
+               End Sub)
+    End Sub
 End Class
