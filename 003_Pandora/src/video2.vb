@@ -317,11 +317,9 @@ Public Class Video2
         framme.Text = "Frame: " & Math.Round(qt2.Movie.Time / stepReal) & " de " & TotalFrame
 
 
-        DataGrid.Rows.Clear()
+        ' Borrar Todo empties the grid, the row count, the delete button and the plots.
+        borrar_todo_Click(sender, EventArgs.Empty)
         tablaPixeles.Rows.Clear()
-        info.Text = "Total de filas: " & DataGrid.RowCount
-        borrarfila.Enabled = False
-        graph_update()
 
         TrackBar1.Value = 0 'seteo el trackbar en cero
 
