@@ -177,8 +177,7 @@ namespace AxQUICKTIMESIMPLELib {
             }
             // The bool comes straight from the control and the wrapper does not interpret it.
             // Callers should check it before calling PlayMovie.
-            bool retVal = this.ocx.OpenMovie();
-            return retVal;
+            return this.ocx.OpenMovie();
         }
         
         public virtual void PlayMovie() {

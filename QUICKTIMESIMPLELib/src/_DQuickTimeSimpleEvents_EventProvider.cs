@@ -6,32 +6,8 @@ namespace QUICKTIMESIMPLELib {
     internal sealed partial class _DQuickTimeSimpleEvents_EventProvider : _DQuickTimeSimpleEvents_Event, IDisposable {
         private void Init()
         {
-            IConnectionPoint tmp = null;
-            // The byte[] constructor needs exactly 16 bytes and reads the first three fields
-            // little-endian, so this is the in-memory layout, not the printed form.
-            Guid tmpGuid = new Guid(
-                new byte[]
-                    {
-                        0xE0,
-                        0x8E,
-                        0x31,
-                        0xB6,
-                        0x53,
-                        0x61,
-                        0xED,
-                        0x44,
-                        0x87,
-                        0xA7,
-                        0x75,
-                        0x93,
-                        0x1F,
-                        0xE3,
-                        0x86,
-                        0xC8
-                    });
-
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
-            m_ConnectionPoint = (IConnectionPoint) tmp;
+            Guid eventsIid = typeof(_DQuickTimeSimpleEvents).GUID;
+            m_ConnectionPointContainer.FindConnectionPoint(ref eventsIid, out m_ConnectionPoint);
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 
