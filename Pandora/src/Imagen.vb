@@ -109,7 +109,7 @@ Public Class Imagen
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles borrarfila.Click
+    Private Sub borrarfila_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles borrarfila.Click
         ' Both tables are deleted before the grid row is removed, because CurrentRow.Index must
         ' still point at the same row. Rows added with Rows.Add are in the Added state, so Delete
         ' takes them out at once and the indices stay aligned with the grid.
@@ -253,8 +253,8 @@ Public Class Imagen
     Private Sub PictureBox_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PictureBox.MouseMove
         If imagenLoaded Then
 
-            Dim X__prov As Integer
-            Dim Y__prov As Integer
+            Dim X_prov As Integer
+            Dim Y_prov As Integer
 
             If e.Button = Windows.Forms.MouseButtons.Right Then
 
@@ -262,17 +262,17 @@ Public Class Imagen
                 ' the current screen position gives that scroll value plus the distance dragged:
                 ' scroll 100, press at 500, now at 450 gives 150. Screen coordinates are used so
                 ' that the picture moving under the cursor does not feed back into the drag.
-                X__prov = PanelScrollX - MousePosition.X
-                Y__prov = PanelScrollY - MousePosition.Y
+                X_prov = PanelScrollX - MousePosition.X
+                Y_prov = PanelScrollY - MousePosition.Y
 
                 ' Targets outside the open range between Minimum and Maximum are ignored, so the
                 ' scroll stays put at the edges.
-                If X__prov > Panel1.HorizontalScroll.Minimum And X__prov < Panel1.HorizontalScroll.Maximum Then
-                    Panel1.HorizontalScroll.Value = X__prov
+                If X_prov > Panel1.HorizontalScroll.Minimum And X_prov < Panel1.HorizontalScroll.Maximum Then
+                    Panel1.HorizontalScroll.Value = X_prov
                 End If
 
-                If Y__prov > Panel1.VerticalScroll.Minimum And Y__prov < Panel1.VerticalScroll.Maximum Then
-                    Panel1.VerticalScroll.Value = Y__prov
+                If Y_prov > Panel1.VerticalScroll.Minimum And Y_prov < Panel1.VerticalScroll.Maximum Then
+                    Panel1.VerticalScroll.Value = Y_prov
                 End If
 
             Else
@@ -295,7 +295,7 @@ Public Class Imagen
         End If
     End Sub
 
-    Private Sub CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cambiar.CheckedChanged
+    Private Sub cambiar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cambiar.CheckedChanged
         DX.Enabled = cambiar.Checked
         DY.Enabled = cambiar.Checked
         unidadX.Enabled = cambiar.Checked
@@ -668,7 +668,7 @@ Public Class Imagen
         imagenInfo.Text = "Imagen: '" & Path.GetFileName(PictureBox.ImageLocation) & "'" & vbNewLine & "Ancho: " & PictureBox.Image.Width & " pix / Alto: " & PictureBox.Image.Height & " pix" & vbNewLine
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadDatos.Click
+    Private Sub LoadDatos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadDatos.Click
         Dim datosImported As Array
         Dim filaImported As Integer
         Dim linea As String
