@@ -74,8 +74,7 @@ Public Class VideoTracking
         Dim segundos As Single = Math.Round((ts - minutos * 60), corteDecimal)
 
         minutos = Math.Truncate(minutos - horas * 60)
-        Dim ret As String = Format(horas, "##00") & ":" & Format(minutos, "##00") & ":" & Format(segundos, formatseg)
-        Return ret
+        Return Format(horas, "##00") & ":" & Format(minutos, "##00") & ":" & Format(segundos, formatseg)
     End Function
 
     Private Sub getFrame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles getFrame.Click
@@ -140,17 +139,16 @@ Public Class VideoTracking
         Bmax = 0
         ' Until Paso 1 has captured a frame there is nothing to sample.
         If pb.Image Is Nothing Then Exit Sub
-        Dim BilBach As New Bitmap(pb.Image.Width, pb.Image.Height)
-        ' BilBach now refers to pb's own image, so the in-place colour filter below alters the
-        ' frame shown in pb, and the rectangles are drawn on that filtered frame.
-        BilBach = pb.Image
+        ' frame is pb's own image, so the in-place colour filter below alters the frame shown in
+        ' pb, and the rectangles are drawn on that filtered frame.
+        Dim frame As Bitmap = pb.Image
         ' Mouse coordinates are used directly as pixel coordinates, so the region is cut to the
         ' image. Both bounds are inclusive.
-        For i = Math.Max(0, Xf - W) To Math.Min(Xf, BilBach.Width - 1)
-            For j = Math.Max(0, Yf - H) To Math.Min(Yf, BilBach.Height - 1)
-                Dim R As Integer = BilBach.GetPixel(i, j).R
-                Dim G As Integer = BilBach.GetPixel(i, j).G
-                Dim B As Integer = BilBach.GetPixel(i, j).B
+        For i = Math.Max(0, Xf - W) To Math.Min(Xf, frame.Width - 1)
+            For j = Math.Max(0, Yf - H) To Math.Min(Yf, frame.Height - 1)
+                Dim R As Integer = frame.GetPixel(i, j).R
+                Dim G As Integer = frame.GetPixel(i, j).G
+                Dim B As Integer = frame.GetPixel(i, j).B
                 If R > Rmax Then
                     Rmax = R
                 End If
@@ -181,17 +179,17 @@ Public Class VideoTracking
         filtro.Blue = New AForge.IntRange(Bmin, Bmax)
 
         ' apply the filter
-        filtro.ApplyInPlace(BilBach)
+        filtro.ApplyInPlace(frame)
         'Convertimos en escala de grises y la aplicamos
-        BilBach = AForge.Imaging.Filters.Grayscale.CommonAlgorithms.BT709.Apply(BilBach)
+        frame = AForge.Imaging.Filters.Grayscale.CommonAlgorithms.BT709.Apply(frame)
 
         'Intento 1
         Dim thresholdFilter As New AForge.Imaging.Filters.Threshold(140)
         ' Threshold needs an 8bpp grayscale image, which is why the grayscale step comes first.
         ' Pixels at 140 or above become white.
-        thresholdFilter.ApplyInPlace(BilBach)
+        thresholdFilter.ApplyInPlace(frame)
 
-        pb2.Image = BilBach
+        pb2.Image = frame
         ' create and configure blob counter
         Dim blobCounter As New AForge.Imaging.BlobCounter()
         ' Blobs smaller than 10x10 pixels are discarded.
@@ -200,7 +198,7 @@ Public Class VideoTracking
         blobCounter.MinHeight = 10
 
         ' locate blobs
-        blobCounter.ProcessImage(BilBach)
+        blobCounter.ProcessImage(frame)
         Dim blobs As AForge.Imaging.Blob() = blobCounter.GetObjectsInformation()
 
         ' create graphics object

@@ -223,8 +223,6 @@ Public Class Video2
             TrackBar1.Value = qt2.Movie.Time 'seteo el valor del telón en el nuevo frame
         End If
 
-        Dim mouse As Point : mouse = System.Windows.Forms.Control.MousePosition
-
         ' tablaPixeles keeps only X and Y, in click order. It is read by drawPoints.
         itemdr = tablaPixeles.NewRow
         itemdr(0) = e.x
@@ -368,7 +366,7 @@ Public Class Video2
     End Sub
 
     Private Function TiempoReal(ByVal ts As Single) As String
-        Dim segundos As Single, minutos As Single, horas As Single, tiempostring As String
+        Dim segundos As Single, minutos As Single, horas As Single
         ' The seconds are taken from the full minute count before minutes are reduced modulo 60,
         ' so these steps must stay in this order. For example, 3725.5 s gives minutos 62, horas 1,
         ' segundos 5.5 and then minutos 2, which prints as 01:02:05.5000.
@@ -376,8 +374,7 @@ Public Class Video2
         horas = Math.Truncate(minutos / 60)
         segundos = Math.Round(ts - minutos * 60, corteDecimal)
         minutos = Math.Truncate(minutos - horas * 60)
-        tiempostring = Format(horas, "##00") & ":" & Format(minutos, "##00") & ":" & Format(segundos, formatseg)
-        Return tiempostring
+        Return Format(horas, "##00") & ":" & Format(minutos, "##00") & ":" & Format(segundos, formatseg)
     End Function
 
     Private Sub borrarfila_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles borrarfila.Click
