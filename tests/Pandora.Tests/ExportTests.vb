@@ -1,4 +1,4 @@
-''' <summary>Exportar datos (issue 5): the file written for each usando, and Imagen's Cargar Datos reading it back.</summary>
+''' <summary>Exportar datos: the file written for each usando, and Imagen's Cargar Datos reading it back.</summary>
 Public Class ExportTests
     Inherits WithFolder
 

@@ -1,7 +1,7 @@
 Imports System.Globalization
 
 ''' <summary>
-''' Video2 (QuickTime, issue 3) and Video (Windows Media Player, issue 4) as Principal opens them:
+''' Video2 (QuickTime) and Video (Windows Media Player) as Principal opens them:
 ''' the click-to-row rules and Video2's time/frame rules, on clips made with ffmpeg.
 ''' </summary>
 Public Class VideoTests

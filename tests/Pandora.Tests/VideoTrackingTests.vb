@@ -1,4 +1,4 @@
-''' <summary>VideoTracking (issue 6): the color range of a selection and the blob found with it.</summary>
+''' <summary>VideoTracking: the color range of a selection and the blob found with it.</summary>
 Public Class VideoTrackingTests
 
     <Fact>
